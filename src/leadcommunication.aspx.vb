@@ -90,7 +90,7 @@ Partial Class LeadCommunication
                         grdPatients.DataBind()
 
                     Else
-                        grdPatients.DataSource = Nothing
+                        grdPatients.DataSource = dt
                         grdPatients.DataBind()
 
                     End If

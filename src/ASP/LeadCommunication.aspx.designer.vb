@@ -9,6 +9,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class sm_leadcommunication_aspx
         Inherits Global.LeadCommunication
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
         Private Shared __stringResource As Object
@@ -135,13 +136,13 @@ Namespace ASP
             parameterContainer.Controls(4).RenderControl(__w)
             parameterContainer.Controls(5).RenderControl(__w)
             parameterContainer.Controls(6).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 0, 424, True)
+            Me.WriteUTF8ResourceString(__w, 0, 6, True)
             parameterContainer.Controls(7).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 424, 2401, True)
+            Me.WriteUTF8ResourceString(__w, 6, 92, True)
             __w.Write(DateTime.Now.ToString("MM/dd/yyyy hh:mm:ss tt"))
             __w.Write("');" & vbCrLf & "            //var serverdate = '")
             __w.Write(DateTime.Now.ToString("dd/MM/yyyy"))
-            Me.WriteUTF8ResourceString(__w, 2825, 22940, True)
+            Me.WriteUTF8ResourceString(__w, 98, 52, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -699,7 +700,7 @@ Namespace ASP
             CType(div, IAttributeAccessor).SetAttribute("class", "LGBorder")
             Dim grid As GridView
             Dim parser As IParserAccessor = div
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(25765, 306, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(150, 25, True))
             grid = Me.__BuildControlgrdPatients()
             parser.AddParsedSubObject(grid)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
@@ -723,7 +724,7 @@ Namespace ASP
             Dim regDateLabel As HtmlGenericControl
             Dim regDateBox As HtmlInputText
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(26071, 700, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(175, 479, True))
             leadNoBox = Me.__BuildControltxtLeadno()
             parser.AddParsedSubObject(leadNoBox)
             parser.AddParsedSubObject(New LiteralControl("  </td> <td style =""width:10%;"">&nbsp;" & vbCrLf & "                                        "))
@@ -744,7 +745,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>    " & vbCrLf & "                                  <td style=""white-space: nowrap; width: 10%"">Communication Count" & vbCrLf & "                                "))
             countBox = Me.__BuildControltxtfcnt()
             parser.AddParsedSubObject(countBox)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(26771, 349, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(654, 123, True))
             regDateLabel = Me.__BuildControllblRegDate()
             parser.AddParsedSubObject(regDateLabel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
@@ -753,7 +754,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
             renewalDateHidden = Me.__BuildControlhdnRenRegdate()
             parser.AddParsedSubObject(renewalDateHidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(27120, 635, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(777, 110, True))
             statusList = Me.__BuildControlcmbLeadStatus()
             parser.AddParsedSubObject(statusList)
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Purpose</td>" & vbCrLf & "                                <td>"))
@@ -771,7 +772,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                            </tr>  " & vbCrLf & "                             <tr>" & vbCrLf & "                                <td>Follow Up Communication</td>" & vbCrLf & "                                <td>"))
             followupDateBox = Me.__BuildControltxtFollowupDate()
             parser.AddParsedSubObject(followupDateBox)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(27755, 375, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(887, 314, True))
             saveButton = Me.__BuildControlbtSave()
             parser.AddParsedSubObject(saveButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
