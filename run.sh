@@ -8,6 +8,7 @@ FCGI_PORT="${FCGI_PORT:-$((PORT + 1))}"
 SITE="$PWD/src"
 dotnet build src/App.vbproj -nologo -v q
 dotnet build stubs/SignInStub.vbproj -nologo -v q
+[ -d src/node_modules/jquery ] || npm install --prefix src --no-audit --no-fund
 [ -f src/App_Data/Emr.db ] || sqlite3 src/App_Data/Emr.db < src/App_Data/Schema.sql
 RUN="$(mktemp -d)"
 chmod 755 "$RUN"

@@ -138,11 +138,11 @@ Namespace ASP
             parameterContainer.Controls(6).RenderControl(__w)
             Me.WriteUTF8ResourceString(__w, 0, 6, True)
             parameterContainer.Controls(7).RenderControl(__w)
-            Me.WriteUTF8ResourceString(__w, 6, 92, True)
+            Me.WriteUTF8ResourceString(__w, 6, 263, True)
             __w.Write(DateTime.Now.ToString("MM/dd/yyyy hh:mm:ss tt"))
             __w.Write("');" & vbCrLf & "            //var serverdate = '")
             __w.Write(DateTime.Now.ToString("dd/MM/yyyy"))
-            Me.WriteUTF8ResourceString(__w, 98, 52, True)
+            Me.WriteUTF8ResourceString(__w, 269, 52, True)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -700,7 +700,7 @@ Namespace ASP
             CType(div, IAttributeAccessor).SetAttribute("class", "LGBorder")
             Dim grid As GridView
             Dim parser As IParserAccessor = div
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(150, 25, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(321, 25, True))
             grid = Me.__BuildControlgrdPatients()
             parser.AddParsedSubObject(grid)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
@@ -724,7 +724,7 @@ Namespace ASP
             Dim regDateLabel As HtmlGenericControl
             Dim regDateBox As HtmlInputText
             Dim parser As IParserAccessor = __ctrl
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(175, 479, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(346, 479, True))
             leadNoBox = Me.__BuildControltxtLeadno()
             parser.AddParsedSubObject(leadNoBox)
             parser.AddParsedSubObject(New LiteralControl("  </td> <td style =""width:10%;"">&nbsp;" & vbCrLf & "                                        "))
@@ -745,7 +745,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>    " & vbCrLf & "                                  <td style=""white-space: nowrap; width: 10%"">Communication Count" & vbCrLf & "                                "))
             countBox = Me.__BuildControltxtfcnt()
             parser.AddParsedSubObject(countBox)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(654, 123, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(825, 123, True))
             regDateLabel = Me.__BuildControllblRegDate()
             parser.AddParsedSubObject(regDateLabel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
@@ -754,7 +754,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
             renewalDateHidden = Me.__BuildControlhdnRenRegdate()
             parser.AddParsedSubObject(renewalDateHidden)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(777, 110, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(948, 110, True))
             statusList = Me.__BuildControlcmbLeadStatus()
             parser.AddParsedSubObject(statusList)
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Purpose</td>" & vbCrLf & "                                <td>"))
@@ -772,7 +772,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                            </tr>  " & vbCrLf & "                             <tr>" & vbCrLf & "                                <td>Follow Up Communication</td>" & vbCrLf & "                                <td>"))
             followupDateBox = Me.__BuildControltxtFollowupDate()
             parser.AddParsedSubObject(followupDateBox)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(887, 314, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1058, 314, True))
             saveButton = Me.__BuildControlbtSave()
             parser.AddParsedSubObject(saveButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))

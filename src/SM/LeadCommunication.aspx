@@ -16,6 +16,8 @@
     <link rel="stylesheet" href="../CSS/EMRPatientRecord.css" type="text/css" />
     <link rel="stylesheet" href="../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css" />
      <link rel="stylesheet" href="../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css" type="text/css" />
+    <script type="text/javascript" src="../node_modules/jquery/jquery.min.js"></script>
+    <script type="text/javascript" src="../Scripts/LeadCommunication.js"></script>
  <script type="text/javascript">
         $(function () {
             var today = new Date('<%=DateTime.Now.ToString("MM/dd/yyyy hh:mm:ss tt")%>');
