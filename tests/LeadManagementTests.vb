@@ -10,13 +10,11 @@ Public Class FreshDatabase
         Dim folder As String = Path.Combine(Path.GetTempPath(), "leadcomm-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         AppDomain.CurrentDomain.SetData("DataDirectory", folder)
-        Using connection As DbConnection = New SqlHelper().OpenConnection()
-            Using command As DbCommand = connection.CreateCommand()
-                command.CommandText = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql")) &
-                    "INSERT INTO USERS VALUES ('U1', 'Asha Nair'), ('U2', 'Ravi Kumar');" &
-                    "INSERT INTO MKLEAD VALUES (1, 'L0001'), (2, 'L0002');"
-                command.ExecuteNonQuery()
-            End Using
+        Dim helper As New SqlHelper
+        Using connection As DbConnection = helper.OpenConnection()
+            helper.CreateCommand(connection, Nothing, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Schema.sql")) &
+                "INSERT INTO USERS VALUES ('U1', 'Asha Nair'), ('U2', 'Ravi Kumar');" &
+                "INSERT INTO MKLEAD VALUES (1, 'L0001'), (2, 'L0002');").ExecuteNonQuery()
         End Using
     End Sub
 End Class
