@@ -139,7 +139,7 @@ Partial Class LeadCommunication
     End Sub
 
     Public Function IsEmail(email As String) As Boolean
-        Static EmailRegex As Regex = New Regex("^[_a-z0-9-]+(.[a-z0-9-]+)@[a-z0-9-]+(.[a-z0-9-]+)*(.[a-z]{2,4})$")
+        Static EmailRegex As Regex = New Regex("^[_a-z0-9-]+(\.[a-z0-9-]+)*@[a-z0-9-]+(\.[a-z0-9-]+)*(\.[a-z]{2,4})$", RegexOptions.IgnoreCase)
         Return EmailRegex.IsMatch(email)
     End Function
     Private Function SavePage() As Boolean
@@ -195,6 +195,10 @@ Partial Class LeadCommunication
             DateStr = txtFollowupDate.Value
             If (_genfun.ConvertToDate(DateStr, dtSerach, "dd/MM/yyyy")) Then
                 LeadCommDTO.FollowUpDt = dtSerach
+            Else
+                RunScript("ShowError('Warning','Enter Follow up date');")
+                txtFollowupDate.Focus()
+                SavePage = False : Exit Function
             End If
 
             DateStr = txtRegDate.Value
