@@ -31,7 +31,7 @@ Partial Class LeadCommunication
             Dim _SalutationBLL As New SalutationBLL
             Dim _SettingsBLL As New SettingsBLL
             Dim dt As New DataTable
-            Dim Puposedt As New DataTable
+            Dim Purposedt As New DataTable
 
             Dim LeadStatusdt As New DataTable
             Dim Leadresultdt As New DataTable
@@ -39,8 +39,8 @@ Partial Class LeadCommunication
 
             If Not IsPostBack Then
 
-                Puposedt = _leadManagementBLL.GetLeadPurpose("")
-                cmbPurpose.DataSource = Puposedt
+                Purposedt = _leadManagementBLL.GetLeadPurpose("")
+                cmbPurpose.DataSource = Purposedt
                 cmbPurpose.DataTextField = "CPC_DESC"
                 cmbPurpose.DataValueField = "CPC_CODE"
                 cmbPurpose.DataBind()
@@ -151,7 +151,7 @@ Partial Class LeadCommunication
         Dim dt As New DataTable
         Dim _registrationBLL As New RegistrationBLL
         Dim blnFlag As Boolean = False
-        Dim dtSerach As DateTime
+        Dim dtParsed As DateTime
         Dim DateStr As String
         Dim poststr As String = ""
         Try
@@ -193,8 +193,8 @@ Partial Class LeadCommunication
             LeadCommDTO.LCC_REMARK = txtdescription.Value
 
             DateStr = txtFollowupDate.Value
-            If (_genfun.ConvertToDate(DateStr, dtSerach, "dd/MM/yyyy")) Then
-                LeadCommDTO.FollowUpDt = dtSerach
+            If (_genfun.ConvertToDate(DateStr, dtParsed, "dd/MM/yyyy")) Then
+                LeadCommDTO.FollowUpDt = dtParsed
             Else
                 RunScript("ShowError('Warning','Enter Follow up date');")
                 txtFollowupDate.Focus()
@@ -202,8 +202,8 @@ Partial Class LeadCommunication
             End If
 
             DateStr = txtRegDate.Value
-            If (_genfun.ConvertToDate(DateStr, dtSerach, "dd/MM/yyyy")) Then
-                LeadCommDTO.EntDate = dtSerach
+            If (_genfun.ConvertToDate(DateStr, dtParsed, "dd/MM/yyyy")) Then
+                LeadCommDTO.EntDate = dtParsed
             End If
 
 
