@@ -537,9 +537,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBind__control26(sender As Object, e As EventArgs)
-            Dim dataContainer As IDataItemContainer
             Dim literal As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
-            dataContainer = CType(literal.BindingContainer, IDataItemContainer)
             literal.SetDataBoundString(0, Convert.ToString(Me.Eval("LCC_SLNO"), CultureInfo.CurrentCulture))
         End Sub
 
@@ -555,9 +553,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control27(sender As Object, e As EventArgs)
-            Dim dataContainer As IDataItemContainer
             Dim descriptionLabel As Label = CType(sender, Label)
-            dataContainer = CType(descriptionLabel.BindingContainer, IDataItemContainer)
             descriptionLabel.Text = Convert.ToString(Me.Eval("CPC_DESC"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -698,95 +694,58 @@ Namespace ASP
             div.ID = "SearchListDiv"
             CType(div, IAttributeAccessor).SetAttribute("style", "margin-top: 3px; height: calc(40vh); overflow: auto; box-sizing: border-box; width: 100%; padding: 0px;")
             CType(div, IAttributeAccessor).SetAttribute("class", "LGBorder")
-            Dim grid As GridView
             Dim parser As IParserAccessor = div
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(321, 25, True))
-            grid = Me.__BuildControlgrdPatients()
-            parser.AddParsedSubObject(grid)
+            parser.AddParsedSubObject(Me.__BuildControlgrdPatients())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
             Return div
         End Function
 
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control12(__ctrl As Control)
-            Dim leadNoBox As HtmlInputText
-            Dim renewalDateHidden As HtmlInputHidden
-            Dim statusList, purposeList, resultList, modeList As DropDownList
-            Dim descriptionArea As HtmlTextArea
-            Dim followupDateBox As HtmlInputText
-            Dim saveButton, closeButton As HtmlInputSubmit
-            Dim sexButton As HtmlInputButton
-            Dim mhCodeHidden As HtmlInputHidden
-            Dim patientSearchButton As HtmlInputButton
-            Dim searchList As HtmlGenericControl
-            Dim userCodeHidden, patientIdHidden, prevSlnoHidden, ldcSlnoHidden As HtmlInputHidden
-            Dim countBox As HtmlInputText
-            Dim regDateLabel As HtmlGenericControl
-            Dim regDateBox As HtmlInputText
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(346, 479, True))
-            leadNoBox = Me.__BuildControltxtLeadno()
-            parser.AddParsedSubObject(leadNoBox)
+            parser.AddParsedSubObject(Me.__BuildControltxtLeadno())
             parser.AddParsedSubObject(New LiteralControl("  </td> <td style =""width:10%;"">&nbsp;" & vbCrLf & "                                        "))
-            mhCodeHidden = Me.__BuildControlhfmhcode()
-            parser.AddParsedSubObject(mhCodeHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhfmhcode())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        "))
-            userCodeHidden = Me.__BuildControlhfuserCode()
-            parser.AddParsedSubObject(userCodeHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhfuserCode())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                         "))
-            patientIdHidden = Me.__BuildControlhfPatientID()
-            parser.AddParsedSubObject(patientIdHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhfPatientID())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            "))
-            prevSlnoHidden = Me.__BuildControlhidPrevSlno()
-            parser.AddParsedSubObject(prevSlnoHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhidPrevSlno())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                         "))
-            ldcSlnoHidden = Me.__BuildControlhidldcSlno()
-            parser.AddParsedSubObject(ldcSlnoHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhidldcSlno())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>    " & vbCrLf & "                                  <td style=""white-space: nowrap; width: 10%"">Communication Count" & vbCrLf & "                                "))
-            countBox = Me.__BuildControltxtfcnt()
-            parser.AddParsedSubObject(countBox)
+            parser.AddParsedSubObject(Me.__BuildControltxtfcnt())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(825, 123, True))
-            regDateLabel = Me.__BuildControllblRegDate()
-            parser.AddParsedSubObject(regDateLabel)
+            parser.AddParsedSubObject(Me.__BuildControllblRegDate())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            regDateBox = Me.__BuildControltxtRegDate()
-            parser.AddParsedSubObject(regDateBox)
+            parser.AddParsedSubObject(Me.__BuildControltxtRegDate())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-            renewalDateHidden = Me.__BuildControlhdnRenRegdate()
-            parser.AddParsedSubObject(renewalDateHidden)
+            parser.AddParsedSubObject(Me.__BuildControlhdnRenRegdate())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(948, 110, True))
-            statusList = Me.__BuildControlcmbLeadStatus()
-            parser.AddParsedSubObject(statusList)
+            parser.AddParsedSubObject(Me.__BuildControlcmbLeadStatus())
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Purpose</td>" & vbCrLf & "                                <td>"))
-            purposeList = Me.__BuildControlcmbPurpose()
-            parser.AddParsedSubObject(purposeList)
+            parser.AddParsedSubObject(Me.__BuildControlcmbPurpose())
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Result</td>" & vbCrLf & "                               <td>"))
-            resultList = Me.__BuildControlcmbleadRslt()
-            parser.AddParsedSubObject(resultList)
+            parser.AddParsedSubObject(Me.__BuildControlcmbleadRslt())
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Communication Mode</td>" & vbCrLf & "                                <td>"))
-            modeList = Me.__BuildControlcmbPrefCom()
-            parser.AddParsedSubObject(modeList)
+            parser.AddParsedSubObject(Me.__BuildControlcmbPrefCom())
             parser.AddParsedSubObject(New LiteralControl("</td>" & vbCrLf & "                            </tr>" & vbCrLf & "                            <tr>" & vbCrLf & "                                <td>Remarks</td>      " & vbCrLf & "                                <td>                          " & vbCrLf & "                               "))
-            descriptionArea = Me.__BuildControltxtdescription()
-            parser.AddParsedSubObject(descriptionArea)
+            parser.AddParsedSubObject(Me.__BuildControltxtdescription())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                </td>" & vbCrLf & "                            </tr>  " & vbCrLf & "                             <tr>" & vbCrLf & "                                <td>Follow Up Communication</td>" & vbCrLf & "                                <td>"))
-            followupDateBox = Me.__BuildControltxtFollowupDate()
-            parser.AddParsedSubObject(followupDateBox)
+            parser.AddParsedSubObject(Me.__BuildControltxtFollowupDate())
             parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1058, 314, True))
-            saveButton = Me.__BuildControlbtSave()
-            parser.AddParsedSubObject(saveButton)
+            parser.AddParsedSubObject(Me.__BuildControlbtSave())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
-            closeButton = Me.__BuildControlbtnRegClose()
-            parser.AddParsedSubObject(closeButton)
+            parser.AddParsedSubObject(Me.__BuildControlbtnRegClose())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                  "))
-            sexButton = Me.__BuildControlbtSex()
-            parser.AddParsedSubObject(sexButton)
+            parser.AddParsedSubObject(Me.__BuildControlbtSex())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                  "))
-            patientSearchButton = Me.__BuildControlbtPatientSearch()
-            parser.AddParsedSubObject(patientSearchButton)
+            parser.AddParsedSubObject(Me.__BuildControlbtPatientSearch())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                      " & vbCrLf & "            </div>" & vbCrLf & "            " & vbCrLf & "                    "))
-            searchList = Me.__BuildControlSearchListDiv()
-            parser.AddParsedSubObject(searchList)
+            parser.AddParsedSubObject(Me.__BuildControlSearchListDiv())
             parser.AddParsedSubObject(New LiteralControl(" " & vbCrLf & "             </div>               " & vbCrLf & "            "))
         End Sub
 
@@ -804,19 +763,13 @@ Namespace ASP
             Dim form As New HtmlForm()
             Me.form1 = form
             form.ID = "form1"
-            Dim manager As ScriptManager
-            Dim progress As UpdateProgress
-            Dim panel As UpdatePanel
             Dim parser As IParserAccessor = form
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
-            manager = Me.__BuildControlScriptManager1()
-            parser.AddParsedSubObject(manager)
+            parser.AddParsedSubObject(Me.__BuildControlScriptManager1())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "       "))
-            progress = Me.__BuildControldivLoadMessage()
-            parser.AddParsedSubObject(progress)
+            parser.AddParsedSubObject(Me.__BuildControldivLoadMessage())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "    "))
-            panel = Me.__BuildControlUpdatePanel2()
-            parser.AddParsedSubObject(panel)
+            parser.AddParsedSubObject(Me.__BuildControlUpdatePanel2())
             parser.AddParsedSubObject(New LiteralControl(" " & vbCrLf & "    "))
             Return form
         End Function
@@ -825,14 +778,12 @@ Namespace ASP
         Private Sub __BuildControlTree(__ctrl As sm_leadcommunication_aspx)
             Me.InitializeCulture()
             Dim head As HtmlHead
-            Dim form As HtmlForm
             Dim parser As IParserAccessor = __ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & vbCrLf & "<!DOCTYPE html>" & vbCrLf & vbCrLf & "<html xmlns=""http://www.w3.org/1999/xhtml"">" & vbCrLf))
             head = Me.__BuildControl__control2()
             parser.AddParsedSubObject(head)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "<body>" & vbCrLf & "    " & vbCrLf & "   " & vbCrLf & vbCrLf & "    <div id=""divMessage"" class=""divNormalMessage"" style=""display: none"">" & vbCrLf & "    </div>" & vbCrLf & "    "))
-            form = Me.__BuildControlform1()
-            parser.AddParsedSubObject(form)
+            parser.AddParsedSubObject(Me.__BuildControlform1())
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf))
         End Sub
 
