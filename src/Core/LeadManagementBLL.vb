@@ -64,16 +64,15 @@ Namespace Cylaza.Mediware.CAS.Core
             Return table
         End Function
 
-        ''' <summary>Stores a new communication of the lead at the hospital, numbered after the ones it has.</summary>
+        ''' <summary>Stores a new communication of the lead at the hospital, numbered after the ones it has; the table gives it its LCC_SLNO.</summary>
         Public Function SaveLeadCommunication(ByVal dto As LeadCommunicationDto) As Boolean
             Using connection As DbConnection = _sqlHelper.OpenConnection()
                 Using transaction As DbTransaction = connection.BeginTransaction()
                     Dim lccNo As Object = _sqlHelper.CreateCommand(connection, transaction, NextCommunicationNoSql, dto.LDC_SLNO, dto.LCC_MHCODE).ExecuteScalar()
-                    Dim lccSlno As Object = _sqlHelper.CreateCommand(connection, transaction, "SELECT COALESCE(MAX(LCC_SLNO), 0) + 1 FROM MKLEADCommu").ExecuteScalar()
                     _sqlHelper.CreateCommand(connection, transaction,
-                        "INSERT INTO MKLEADCommu (LCC_SLNO, LCC_NO, LDC_SLNO, LCC_MHCODE, CPC_CODE, LSC_CODE, CRC_CODE, CTC_CODE, LCC_REMARK, LCC_FOLLOWUPDT, LCC_DATE, LCC_USERCODE)" &
-                        " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11)",
-                        lccSlno, lccNo, dto.LDC_SLNO, dto.LCC_MHCODE, dto.CPC_CODE, dto.LSC_CODE, dto.CRC_CODE, dto.CTC_CODE,
+                        "INSERT INTO MKLEADCommu (LCC_NO, LDC_SLNO, LCC_MHCODE, CPC_CODE, LSC_CODE, CRC_CODE, CTC_CODE, LCC_REMARK, LCC_FOLLOWUPDT, LCC_DATE, LCC_USERCODE)" &
+                        " VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
+                        lccNo, dto.LDC_SLNO, dto.LCC_MHCODE, dto.CPC_CODE, dto.LSC_CODE, dto.CRC_CODE, dto.CTC_CODE,
                         dto.LCC_REMARK, dto.FollowUpDt, dto.EntDate, dto.UserCode).ExecuteNonQuery()
                     transaction.Commit()
                 End Using
